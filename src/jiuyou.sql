@@ -1,0 +1,1 @@
+CREATE TABLE xianjinshouzhi (shijian DATETIME, id INTEGER, money CURRENCY, jingban TEXT, fangxiang TEXT, shixiang TEXT);

@@ -1,0 +1,5 @@
+''' <summary>
+''' A card's earlier balance; huiyuankajz keeps one but reads nothing from it yet.
+''' </summary>
+Public Class oldmoney
+End Class
