@@ -7,5 +7,5 @@ here=$(cd "$(dirname "$0")" && pwd)
 mkdir -p "$HOME/.mono/registry/CurrentUser" "$HOME/d/dradetro/Data"
 cp -rn "$here/registry/." "$HOME/.mono/registry/CurrentUser/"
 for db in taltavia zhyocar; do
-  [ -e "$HOME/d/dradetro/Data/$db.mdb" ] || sqlite3 "$HOME/d/dradetro/Data/$db.mdb" < "$here/$db.sql"
+  [ -e "$HOME/d/dradetro/Data/$db.mdb" ] || sqlite3 "$HOME/d/dradetro/Data/$db.mdb" < "$here/$db.sql" >/dev/null
 done

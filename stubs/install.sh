@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Installs from Debian, where missing, what the program and its stand-ins run on, and starts the
 # receipt printer's stand-in: CUPS with cups-pdf as the default queue, which writes each receipt as
-# a PDF (for root, under /var/spool/cups-pdf/ANONYMOUS).
+# a PDF in ~/PDF of the user who printed.
 set -e
 need=""
 for p in mono-devel xvfb sqlite3 cups printer-driver-cups-pdf fonts-wqy-zenhei; do
