@@ -1,4 +1,3 @@
-PRAGMA journal_mode=WAL;
 CREATE TABLE huiyuanka (youhui CURRENCY, shengri TEXT, leixing TEXT, name TEXT, fkdate DATETIME, cardkey TEXT, zhuangtai TEXT, zhengjian TEXT, jzriqi DATETIME, dianhua TEXT);
 CREATE TABLE taocan (kahao TEXT, xiangmu TEXT, cishu INTEGER);
 CREATE TABLE xiaofei (shijian DATETIME, fangshi TEXT, cardkey TEXT, xiangmu TEXT, money CURRENCY, zhiban TEXT, jifen INTEGER, nam TEXT, bumen TEXT, dianhua TEXT, cv TEXT, bey TEXT, sy TEXT);

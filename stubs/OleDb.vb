@@ -10,7 +10,8 @@ Namespace Global.System.Data.OleDb
     ''' <summary>
     ''' Data Source names a Windows path; its drive letter is a folder of that letter in the home
     ''' folder, so d:\dradetro\Data\taltavia.mdb is ~/d/dradetro/Data/taltavia.mdb. A missing file
-    ''' fails on Open, as Jet does.
+    ''' fails on Open, as Jet does. The file is kept in WAL mode, so that a reader left open does
+    ''' not lock out writers, as with Jet.
     ''' </summary>
     Public Class OleDbConnection
         Implements IDisposable
@@ -19,7 +20,7 @@ Namespace Global.System.Data.OleDb
         Public Sub New(ByVal connectionString As String)
             Dim m As Match = Regex.Match(connectionString, "Data Source=(\w):\\([^;]*)", RegexOptions.IgnoreCase)
             Dim path As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), m.Groups(1).Value, m.Groups(2).Value.Replace("\", "/"))
-            sqlite = New SqliteConnection("Data Source=" & path & ";FailIfMissing=True")
+            sqlite = New SqliteConnection("Data Source=" & path & ";FailIfMissing=True;Journal Mode=Wal")
         End Sub
         Public Sub Open()
             sqlite.Open()

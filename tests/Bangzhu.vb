@@ -16,7 +16,7 @@ Module Bangzhu
     Public ReadOnly Data As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "d/dradetro/Data")
 
     Public Sub Sql(ByVal db As String, ByVal sql As String, ParamArray values As Object())
-        Using cn As New SqliteConnection("Data Source=" & Path.Combine(Data, db & ".mdb"))
+        Using cn As New SqliteConnection("Data Source=" & Path.Combine(Data, db & ".mdb") & ";Journal Mode=Wal")
             cn.Open()
             Using cmd As New SqliteCommand(sql, cn)
                 For Each v As Object In values
@@ -29,7 +29,7 @@ Module Bangzhu
     End Sub
 
     Public Function Scalar(ByVal db As String, ByVal sql As String) As Object
-        Using cn As New SqliteConnection("Data Source=" & db)
+        Using cn As New SqliteConnection("Data Source=" & db & ";Journal Mode=Wal")
             cn.Open()
             Using cmd As New SqliteCommand(sql, cn)
                 Return cmd.ExecuteScalar()
@@ -66,8 +66,13 @@ Module Bangzhu
         box.GetType().GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(Chr(13))})
     End Sub
 
-    Public Function Cell(ByVal grid As DataGrid, ByVal row As Integer, ByVal column As String) As Object
-        Return CType(grid.DataSource, DataTable).Rows(row)(column)
+    Public Function Table(ByVal grid As DataGrid) As DataTable
+        If TypeOf grid.DataSource Is DataSet Then Return CType(grid.DataSource, DataSet).Tables(grid.DataMember)
+        Return grid.DataSource
+    End Function
+
+    Public Function Column(ByVal grid As DataGrid, ByVal name As String) As Object()
+        Return Table(grid).Rows.Cast(Of DataRow).Select(Function(r) r(name)).ToArray()
     End Function
 
     Private server As Thread
