@@ -47,6 +47,7 @@ Partial Public Class caigoutuihuo
         Me.DataGrid1.RowHeadersVisible = False
         Me.DataGrid1.Size = New System.Drawing.Size(1129, 642)
         Me.DataGrid1.TabIndex = 0
+        Me.DataGrid1.TabStop = False
         '
         'DateTimePicker1
         '

@@ -55,6 +55,7 @@ Partial Class xiaoshoujilu
         Me.DataGrid1.RowHeadersVisible = False
         Me.DataGrid1.Size = New System.Drawing.Size(1227, 598)
         Me.DataGrid1.TabIndex = 0
+        Me.DataGrid1.TabStop = False
         '
         'DateTimePicker1
         '

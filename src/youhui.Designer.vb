@@ -49,6 +49,7 @@ Partial Class youhui
         Me.DataGrid1.RowHeadersVisible = False
         Me.DataGrid1.Size = New System.Drawing.Size(1014, 607)
         Me.DataGrid1.TabIndex = 0
+        Me.DataGrid1.TabStop = False
         '
         'DateTimePicker1
         '

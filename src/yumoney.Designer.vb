@@ -89,6 +89,7 @@ Partial Public Class yumoney
         Me.DataGrid1.RowHeadersVisible = False
         Me.DataGrid1.Size = New System.Drawing.Size(1152, 638)
         Me.DataGrid1.TabIndex = 6
+        Me.DataGrid1.TabStop = False
         '
         'TextBox1
         '

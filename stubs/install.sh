@@ -4,7 +4,7 @@
 # a PDF in ~/PDF of the user who printed.
 set -e
 need=""
-for p in mono-devel xvfb sqlite3 cups printer-driver-cups-pdf fonts-wqy-zenhei; do
+for p in mono-devel xvfb xauth sqlite3 cups printer-driver-cups-pdf fonts-wqy-zenhei; do
   dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then

@@ -11,6 +11,7 @@ Public Class ChaxunTests
         Dim pickers = f.Controls.OfType(Of DateTimePicker).OrderBy(Function(p) p.Name).ToArray()
         pickers(0).Value = first
         pickers(1).Value = last
+        f.Controls.OfType(Of Button).First().Focus() ' as a click on a button moves the focus
         Return f
     End Function
 
