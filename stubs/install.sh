@@ -12,8 +12,10 @@ if [ -n "$need" ]; then
   DEBIAN_FRONTEND=noninteractive apt-get install -y $need
 fi
 pgrep -x cupsd >/dev/null || cupsd
-for i in 1 2 3 4 5 6 7 8 9 10; do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 1; done
-if ! lpstat -d 2>/dev/null | grep -q ': PDF'; then
-  lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
-  lpadmin -d PDF
-fi
+# cupsd takes a moment before it accepts a new queue
+for i in $(seq 1 30); do
+  lpstat -d 2>/dev/null | grep -q ': PDF' && break
+  lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null && lpadmin -d PDF
+  sleep 1
+done
+lpstat -d | grep -q ': PDF'
