@@ -54,7 +54,7 @@ Public Class zhucebiao
     Public Function tai() As String
         Dim reg As RegistryKey
         Dim xianqian As String
-        reg = Registry.CurrentUser.OpenSubKey("LYDJDgwb", False)
+        reg = Registry.CurrentUser.OpenSubKey("LYDJD\\gwb", False)
         xianqian = reg.GetValue("qiantai", 0)
         reg.Close()
         Return xianqian

@@ -39,6 +39,7 @@ Public Class ChuangtiTests
         zhc.setfangshi("储值卡")
         Assert.Equal("储值卡", zhc.fangshi())
         Assert.Equal("0", zhc.baojing())
+        Assert.Equal("0", zhc.tai())
     End Sub
 
     <Fact>
