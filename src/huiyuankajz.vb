@@ -66,11 +66,11 @@ Partial Public Class huiyuankajz
         ' The lookup runs only on Enter, as the form's label tells staff to press it after typing
         ' a number by hand.
         If e.KeyChar = Chr(13) Then
+            Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             Try
                 jifen = 0
                 cishu = 0
                 Dim zhc As New zhucebiao
-                Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
                 con.Open()
                 Dim ocm As New OleDbCommand
                 ocm.Connection = con
@@ -146,6 +146,8 @@ Partial Public Class huiyuankajz
                 ' Every failure in the lookup, including connection errors, shows this same
                 ' message followed by the exception text.
                 MessageBox.Show("此卡不存在或优惠方式未定义！" & ex.ToString)
+            Finally
+                con.Close()
             End Try
         End If
     End Sub
@@ -163,9 +165,12 @@ Partial Public Class huiyuankajz
     ''' lowers that service's count by one, refreshes the grid and prints a receipt.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        ' jzriq is the validity date of the card that the last lookup found; after an expired or
+        ' unknown card it is past, so no use is recorded on the card number left in the box.
+        If Now > jzriq Then MessageBox.Show("此卡已经超过有效期") : Exit Sub
+        Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim zhc As New zhucebiao
-            Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             con.Open()
             Dim ocm As New OleDbCommand
             ocm.Connection = con
@@ -180,10 +185,22 @@ Partial Public Class huiyuankajz
             Dim xxx As String = "0"
             Dim leixing As String = "储值卡"
 
-            ' OleDb binds ? placeholders by position, not by name, so the AddWithValue calls below
-            ' must stay in the same order as this column list.
-            ocm.CommandText = "insert into xiaofei(shijian,fangshi,cardkey,xiangmu,[money],zhiban,jifen,nam,bumen,dianhua,cv,bey,sy)values(#" & Convert.ToDateTime(Now.ToString) & "#,?,?,?,?,?,?,?,?,?,?,?,?)"
+            ' The count is read before anything is written, so a card box that is empty, a service
+            ' with no package row (the read throws) or one with no uses left records nothing.
+            ocm.CommandText = "select cishu from taocan where kahao=? and xiangmu=?"
             ocm.Parameters.Clear()
+            ocm.Parameters.AddWithValue("?", TextBox2.Text)
+            ocm.Parameters.AddWithValue("?", ComboBox1.Text)
+            Dim odr12 As OleDbDataReader = ocm.ExecuteReader
+            odr12.Read()
+            Dim xx As Integer = odr12.Item(0)
+            odr12.Close()
+            If xx < 1 Then MessageBox.Show("此项目套餐次数已用完！") : Exit Sub
+            ' OleDb binds ? placeholders by position, not by name, so the parameters below must
+            ' stay in the same order as this column list.
+            ocm.CommandText = "insert into xiaofei(shijian,fangshi,cardkey,xiangmu,[money],zhiban,jifen,nam,bumen,dianhua,cv,bey,sy)values(?,?,?,?,?,?,?,?,?,?,?,?,?)"
+            ocm.Parameters.Clear()
+            ocm.Parameters.Add("?", OleDbType.Date).Value = Now
             ocm.Parameters.AddWithValue("?", leixing)
             ocm.Parameters.AddWithValue("?", TextBox2.Text)
             ocm.Parameters.AddWithValue("?", Trim(ComboBox1.Text))
@@ -198,17 +215,8 @@ Partial Public Class huiyuankajz
             ocm.Parameters.AddWithValue("?", xxx)
             ocm.Parameters.AddWithValue("?", xxx)
             ocm.ExecuteNonQuery()
-            ' The xiaofei row is already written before the count is read and updated here.
-            ocm.CommandText = "select cishu from taocan where kahao=? and xiangmu=?"
-            ocm.Parameters.Clear()
-            ocm.Parameters.AddWithValue("?", TextBox2.Text)
-            ocm.Parameters.AddWithValue("?", ComboBox1.Text)
-            Dim odr12 As OleDbDataReader = ocm.ExecuteReader
-            odr12.Read()
-            Dim xx As Integer = odr12.Item(0)
-            odr12.Close()
             ' The count is lowered by reading it and writing it back, not by an update expression.
-            ' For example, 5 is written back as "4", and a count of 0 becomes "-1".
+            ' For example, 5 is written back as "4".
             Dim yyy As String = xx - 1
             ocm.CommandText = "update taocan set cishu=? where kahao=? and xiangmu=?"
             ocm.Parameters.Clear()
@@ -253,6 +261,8 @@ Partial Public Class huiyuankajz
             Me.yumoney = 0
             Me.zongm = 1
             TextBox2.Focus()
+        Finally
+            con.Close()
         End Try
     End Sub
 
@@ -279,6 +289,8 @@ Partial Public Class huiyuankajz
             e.Graphics.DrawString("=============================================", printFont1, Brushes.Black, 25, x + 110)
             e.Graphics.DrawString(pdianhua, printFont1, Brushes.Black, 20, x + 130)
             e.Graphics.DrawString("  欢迎下次光临", printFont1, Brushes.Black, 30, x + 160)
+            printFont1.Dispose()
+            printFont2.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
         End Try
@@ -294,11 +306,11 @@ Partial Public Class huiyuankajz
     ''' </summary>
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         If e.KeyChar = Chr(13) Then
+            Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             Try
                 jifen = 0
                 cishu = 0
                 Dim zhc As New zhucebiao
-                Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
                 con.Open()
                 Dim ocm As New OleDbCommand
                 ocm.Connection = con
@@ -366,6 +378,8 @@ Partial Public Class huiyuankajz
                 Button2.Focus()
             Catch ex As Exception
                 MessageBox.Show("此卡不存在或优惠方式未定义！" & ex.ToString)
+            Finally
+                con.Close()
             End Try
         End If
     End Sub

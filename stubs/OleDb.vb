@@ -50,8 +50,9 @@ Namespace Global.System.Data.OleDb
     End Class
 
     ''' <summary>
-    ''' Jet's #date# literals and Date parameters both become one sortable text, the form in which
-    ''' dates are stored, so that &gt;= and &lt;= compare as Jet does. Each ? takes the next
+    ''' Jet's #date# literals (read month first, whatever the machine's regional settings) and Date
+    ''' parameters both become one sortable text, the form in which dates are stored, so that &gt;=
+    ''' and &lt;= compare as Jet does. Each ? takes the next
     ''' parameter by position, whatever its name; parameters beyond the markers are left out.
     ''' </summary>
     Public Class OleDbCommand
@@ -60,7 +61,7 @@ Namespace Global.System.Data.OleDb
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Friend Function ToSqlite() As SqliteCommand
-            Dim sql As String = Regex.Replace(CommandText, "#([^#]*)#", Function(m) "'" & Riqi(Date.Parse(m.Groups(1).Value)) & "'")
+            Dim sql As String = Regex.Replace(CommandText, "#([^#]*)#", Function(m) "'" & Riqi(Date.Parse(m.Groups(1).Value, CultureInfo.InvariantCulture)) & "'")
             Dim cmd As New SqliteCommand(sql, Connection.sqlite)
             For i As Integer = 0 To Math.Min(sql.Split("?"c).Length - 1, Parameters.Count) - 1
                 Dim v As Object = Parameters(i).Value

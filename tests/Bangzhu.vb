@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -55,6 +56,17 @@ Module Bangzhu
         t.Stop()
         Return seen
     End Function
+
+    ''' <summary>Runs the action as on a machine whose regional format puts the day first.</summary>
+    Public Sub DayFirst(ByVal action As Action)
+        Dim old As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-GB")
+        Try
+            action()
+        Finally
+            Thread.CurrentThread.CurrentCulture = old
+        End Try
+    End Sub
 
     Public Function Shown(Of T As Form)(ByVal f As T) As T
         f.Show()

@@ -65,12 +65,35 @@ Public Class HuiyuankaTests
         f.TextBox2.Text = "K2005"
         Messages(Sub() Enter(f.TextBox2))
         f.ComboBox1.SelectedIndex = 1
-        Assert.Equal({"结帐成功!套餐次数已经减 1 ！"}, Messages(Sub() f.Button2.PerformClick()))
+        DayFirst(Sub() Assert.Equal({"结帐成功!套餐次数已经减 1 ！"}, Messages(Sub() f.Button2.PerformClick())))
         Dim grid As DataTable = f.DataGridView1.DataSource
         Assert.Equal(1L, grid.Select("项目='打蜡'").Single()("可消费次数"))
-        Assert.Equal(1L, Scalar(Data & "/taltavia.mdb", "select count(*) from xiaofei where cardkey='K2005' and xiangmu='打蜡' and fangshi='储值卡'"))
+        Assert.Equal(1L, Scalar(Data & "/taltavia.mdb", "select count(*) from xiaofei where cardkey='K2005' and xiangmu='打蜡' and fangshi='储值卡' and date(shijian)=date('now','localtime')"))
         Assert.Single(printed)
         Assert.Equal("", f.TextBox2.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NothingIsRecordedWithoutAUseLeftOrAValidCard()
+        Card("K2006", "13900000006", Now.AddYears(1))
+        Card("K2007", "13900000007", Now.AddDays(-1))
+        Sql("taltavia", "update taocan set cishu=0 where kahao='K2006' and xiangmu='打蜡'")
+        Dim f As huiyuankajz = Shown(New huiyuankajz)
+        f.TextBox2.Text = "K2006"
+        Messages(Sub() Enter(f.TextBox2))
+        f.ComboBox1.SelectedIndex = 1
+        Assert.Equal({"此项目套餐次数已用完！"}, Messages(Sub() f.Button2.PerformClick()))
+        f.TextBox2.Text = ""
+        Assert.Single(Messages(Sub() f.Button2.PerformClick()))
+        f.TextBox2.Text = "K2007"
+        Messages(Sub() Enter(f.TextBox2))
+        f.ComboBox1.SelectedIndex = 0
+        Assert.Equal({"此卡已经超过有效期"}, Messages(Sub() f.Button2.PerformClick()))
+        Dim db As String = Data & "/taltavia.mdb"
+        Assert.Equal(0L, Scalar(db, "select count(*) from xiaofei where cardkey in ('K2006','K2007','')"))
+        Assert.Equal(0L, Scalar(db, "select cishu from taocan where kahao='K2006' and xiangmu='打蜡'"))
+        Assert.Equal(5L, Scalar(db, "select cishu from taocan where kahao='K2007' and xiangmu='洗车'"))
         f.Close()
     End Sub
 End Class
