@@ -21,19 +21,19 @@ Partial Public Class caigoutuihuo
         Dim StrDate As System.Data.OleDb.OleDbDataReader
         Dim ds As DataSet
         Dim cUse As Decimal
+        Dim sConn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim zhuce As New zhucebiao
             Dim cn As String
             cn = zhuce.str & "initial catalog = fuzhuang"
-            Dim sConn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             sConn.Open()
             Adapter = New System.Data.OleDb.OleDbDataAdapter
             Adapter.SelectCommand = New System.Data.OleDb.OleDbCommand
             Adapter.SelectCommand.Connection = sConn
             ds = New DataSet
-            ' The picked time of day is dropped, so the range runs from 00:00:01 on the start
+            ' The picked time of day is dropped, so the range runs from 00:00:00 on the start
             ' date to 23:59:59 on the end date.
-            dateBegin = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            dateBegin = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             dateEnd = New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
             Dim strCount As Integer = 0
             '建立参数
@@ -50,7 +50,7 @@ Partial Public Class caigoutuihuo
             DataGrid1.SetDataBinding(ds, "caigou")
             ' The same three parameters are reused, so the total covers exactly the rows shown
             ' in the grid.
-            Adapter.SelectCommand.CommandText = "select sum(money) from caigou where shijian>=? and shijian<=? and shuliang<?"
+            Adapter.SelectCommand.CommandText = "select sum([money]) from caigou where shijian>=? and shijian<=? and shuliang<?"
 
             StrDate = Adapter.SelectCommand.ExecuteReader
             StrDate.Read()
@@ -65,6 +65,8 @@ Partial Public Class caigoutuihuo
             sConn.Close()
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+        Finally
+            sConn.Close()
         End Try
     End Sub
 End Class

@@ -44,11 +44,11 @@ Public Class xiaoshoujilu
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ''按日期查询总消费金额
+        Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim ds = New DataSet
             Dim zh As zhucebiao = New zhucebiao
 
-            Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             CN.Open()
             Dim cmd = New OleDb.OleDbCommand
             cmd.Connection = CN
@@ -58,28 +58,24 @@ Public Class xiaoshoujilu
             Dim DS1 As New DataSet
 
             Dim strDate1, strDate2 As Date
-            ' The range runs from 00:00:01 on the start day to 23:59:59 on the end day, so a
-            ' shijian stamped exactly at midnight on the start day is outside it. If
-            ' DateTimePicker1 is later than DateTimePicker2, no rows match and the total query
-            ' fails as described below.
-            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            ' The range runs from 00:00:00 on the start day to 23:59:59 on the end day. If
+            ' DateTimePicker1 is later than DateTimePicker2, no rows match and the total is 0.
+            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             strDate2 = New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
             ''显示明细
-            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "#"
+            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=? and shijian<=?"
+            DA.SelectCommand.Parameters.Add("@strDate1", OleDb.OleDbType.Date).Value = strDate1
+            DA.SelectCommand.Parameters.Add("@strDate2", OleDb.OleDbType.Date).Value = strDate2
             DA.Fill(ds, "huizong")
             DataGrid1.DataSource = ds.Tables("huizong")
 
-            ' The dates are joined into #...# literals as text from the Date's default string
-            ' conversion, so the literal's format follows the machine's regional settings. Both
-            ' queries in each handler build it the same way, so the grid and the total cover the
-            ' same rows.
-            DA.SelectCommand.CommandText = "select sum(money) from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "#"
+            ' The dates go as the first two parameters, whatever the machine's regional settings,
+            ' and the total query reuses them, so the grid and the total cover the same rows.
+            DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=?"
             Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
             r5.Read()
-            ' SUM over zero rows returns DBNull, and CDec of DBNull throws. The Catch then shows
-            ' the message, the grid already shows the empty table, and Label3 keeps the previous
-            ' total.
-            Dim chuzhi As Decimal = CDec(r5.Item(0))
+            ' SUM over zero rows returns DBNull, shown as a total of 0.
+            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
             ' Math.Round on a Decimal rounds half to even. For example, 12.345 becomes 12.34 and
             ' 12.355 becomes 12.36.
             Label3.Text = Math.Round(chuzhi, 2)
@@ -87,15 +83,17 @@ Public Class xiaoshoujilu
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
 
+        Finally
+            CN.Close()
         End Try
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ''按类型查询消费
+        Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim ds = New DataSet
             Dim zh As zhucebiao = New zhucebiao
-            Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             CN.Open()
             Dim cmd = New OleDb.OleDbCommand
             cmd.Connection = CN
@@ -105,30 +103,34 @@ Public Class xiaoshoujilu
             Dim DS1 As New DataSet
 
             Dim strDate1, strDate2 As Date
-            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             strDate2 = New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
             ''显示明细
-            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and xiangmu=?"
+            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=? and shijian<=? and xiangmu=?"
+            DA.SelectCommand.Parameters.Add("@strDate1", OleDb.OleDbType.Date).Value = strDate1
+            DA.SelectCommand.Parameters.Add("@strDate2", OleDb.OleDbType.Date).Value = strDate2
             ' OleDb binds parameters by position to each ?, and the "@xiangmu" name is not used
             ' for matching. The sum query below reuses this same Parameters collection, so its
-            ' single ? gets this value again. A new ? in either query needs a parameter added in
-            ' matching order.
+            ' three ? get the two dates and this value again. A new ? in either query needs a
+            ' parameter added in matching order.
             DA.SelectCommand.Parameters.AddWithValue("@xiangmu", ComboBox1.Text)
             DA.Fill(ds, "huizong")
             DataGrid1.DataSource = ds.Tables("huizong")
 
             ' Fill leaves the connection open because it was opened before Fill, so ExecuteReader
             ' can run on the same command without reopening it.
-            DA.SelectCommand.CommandText = "select sum(money) from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and xiangmu=?"
+            DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and xiangmu=?"
             Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
             r5.Read()
-            Dim chuzhi As Decimal = CDec(r5.Item(0))
+            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
             Label3.Text = Math.Round(chuzhi, 2)
             CN.Close()
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
 
+        Finally
+            CN.Close()
         End Try
     End Sub
 
@@ -138,10 +140,10 @@ Public Class xiaoshoujilu
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ''按员工查询提成
+        Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim ds = New DataSet
             Dim zh As zhucebiao = New zhucebiao
-            Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             CN.Open()
             Dim cmd = New OleDb.OleDbCommand
             cmd.Connection = CN
@@ -151,35 +153,39 @@ Public Class xiaoshoujilu
             Dim DS1 As New DataSet
 
             Dim strDate1, strDate2 As Date
-            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             strDate2 = New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
             ''显示明细
-            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,shuliang as 数量,[money] as 金额,yuangong as 员工,chepai as 车牌号,beizhu as 备注 from ticheng where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and yuangong=?"
+            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,shuliang as 数量,[money] as 金额,yuangong as 员工,chepai as 车牌号,beizhu as 备注 from ticheng where shijian>=? and shijian<=? and yuangong=?"
+            DA.SelectCommand.Parameters.Add("@strDate1", OleDb.OleDbType.Date).Value = strDate1
+            DA.SelectCommand.Parameters.Add("@strDate2", OleDb.OleDbType.Date).Value = strDate2
             ' The employee must match yuangong exactly. The combo's list holds only names that
             ' already appear in ticheng.
             DA.SelectCommand.Parameters.AddWithValue("@yuangong", ComboBox2.Text)
             DA.Fill(ds, "ticheng")
             DataGrid1.DataSource = ds.Tables("ticheng")
 
-            DA.SelectCommand.CommandText = "select sum(money) from ticheng where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and yuangong=?"
+            DA.SelectCommand.CommandText = "select sum([money]) from ticheng where shijian>=? and shijian<=? and yuangong=?"
             Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
             r5.Read()
-            Dim chuzhi As Decimal = CDec(r5.Item(0))
+            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
             Label3.Text = Math.Round(chuzhi, 2)
             CN.Close()
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
 
+        Finally
+            CN.Close()
         End Try
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ''按支付方式查询
+        Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim ds = New DataSet
             Dim zh As zhucebiao = New zhucebiao
-            Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             CN.Open()
             Dim cmd = New OleDb.OleDbCommand
             cmd.Connection = CN
@@ -189,35 +195,39 @@ Public Class xiaoshoujilu
             Dim DS1 As New DataSet
 
             Dim strDate1, strDate2 As Date
-            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             strDate2 = New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
             ''显示明细
-            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and fangshi=?"
+            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=? and shijian<=? and fangshi=?"
+            DA.SelectCommand.Parameters.Add("@strDate1", OleDb.OleDbType.Date).Value = strDate1
+            DA.SelectCommand.Parameters.Add("@strDate2", OleDb.OleDbType.Date).Value = strDate2
             ' ComboBox3 accepts typed text, so a value not in its list is still sent and must
             ' equal the stored fangshi exactly to match.
             DA.SelectCommand.Parameters.AddWithValue("@fangshi", ComboBox3.Text)
             DA.Fill(ds, "huizong")
             DataGrid1.DataSource = ds.Tables("huizong")
 
-            DA.SelectCommand.CommandText = "select sum(money) from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and fangshi=?"
+            DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and fangshi=?"
             Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
             r5.Read()
-            Dim chuzhi As Decimal = CDec(r5.Item(0))
+            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
             Label3.Text = Math.Round(chuzhi, 2)
             CN.Close()
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
 
+        Finally
+            CN.Close()
         End Try
     End Sub
     ''按车牌号查询
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+        Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim ds = New DataSet
             Dim zh As zhucebiao = New zhucebiao
-            Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             CN.Open()
             Dim cmd = New OleDb.OleDbCommand
             cmd.Connection = CN
@@ -227,34 +237,38 @@ Public Class xiaoshoujilu
             Dim DS1 As New DataSet
 
             Dim strDate1, strDate2 As Date
-            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             strDate2 = New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
             ''显示明细
-            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and chepai=?"
+            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=? and shijian<=? and chepai=?"
+            DA.SelectCommand.Parameters.Add("@strDate1", OleDb.OleDbType.Date).Value = strDate1
+            DA.SelectCommand.Parameters.Add("@strDate2", OleDb.OleDbType.Date).Value = strDate2
             ' The plate must match chepai exactly. There is no partial or LIKE matching, and the
             ' same holds for dianhua and bianhao below.
             DA.SelectCommand.Parameters.AddWithValue("@chepai", TextBox1.Text)
             DA.Fill(ds, "huizong")
             DataGrid1.DataSource = ds.Tables("huizong")
 
-            DA.SelectCommand.CommandText = "select sum(money) from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and chepai=?"
+            DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and chepai=?"
             Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
             r5.Read()
-            Dim chuzhi As Decimal = CDec(r5.Item(0))
+            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
             Label3.Text = Math.Round(chuzhi, 2)
             CN.Close()
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
 
+        Finally
+            CN.Close()
         End Try
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim ds = New DataSet
             Dim zh As zhucebiao = New zhucebiao
-            Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             CN.Open()
             Dim cmd = New OleDb.OleDbCommand
             cmd.Connection = CN
@@ -264,32 +278,36 @@ Public Class xiaoshoujilu
             Dim DS1 As New DataSet
 
             Dim strDate1, strDate2 As Date
-            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             strDate2 = New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
             ''显示明细
-            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and dianhua=?"
+            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=? and shijian<=? and dianhua=?"
+            DA.SelectCommand.Parameters.Add("@strDate1", OleDb.OleDbType.Date).Value = strDate1
+            DA.SelectCommand.Parameters.Add("@strDate2", OleDb.OleDbType.Date).Value = strDate2
             DA.SelectCommand.Parameters.AddWithValue("@dianhua", TextBox2.Text)
             DA.Fill(ds, "huizong")
             DataGrid1.DataSource = ds.Tables("huizong")
 
-            DA.SelectCommand.CommandText = "select sum(money) from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and dianhua=?"
+            DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and dianhua=?"
             Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
             r5.Read()
-            Dim chuzhi As Decimal = CDec(r5.Item(0))
+            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
             Label3.Text = Math.Round(chuzhi, 2)
             CN.Close()
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
 
+        Finally
+            CN.Close()
         End Try
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim ds = New DataSet
             Dim zh As zhucebiao = New zhucebiao
-            Dim CN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             CN.Open()
             Dim cmd = New OleDb.OleDbCommand
             cmd.Connection = CN
@@ -299,25 +317,29 @@ Public Class xiaoshoujilu
             Dim DS1 As New DataSet
 
             Dim strDate1, strDate2 As Date
-            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            strDate1 = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             strDate2 = New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
             ''显示明细
-            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and bianhao=?"
+            DA.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 项目,danjia as 单价,shuliang as 数量,[money] as 金额,yuangong as 员工,fangshi as 结账方式,chepai as 车牌号,dianhua as 电话,xingming as 姓名,beizhu as 备注 from huizong where shijian>=? and shijian<=? and bianhao=?"
+            DA.SelectCommand.Parameters.Add("@strDate1", OleDb.OleDbType.Date).Value = strDate1
+            DA.SelectCommand.Parameters.Add("@strDate2", OleDb.OleDbType.Date).Value = strDate2
             ' bianhao filters the rows but is not among the displayed columns.
             DA.SelectCommand.Parameters.AddWithValue("@bianhao", TextBox3.Text)
             DA.Fill(ds, "huizong")
             DataGrid1.DataSource = ds.Tables("huizong")
 
-            DA.SelectCommand.CommandText = "select sum(money) from huizong where shijian>=#" & strDate1 & "# and shijian<=#" & strDate2 & "# and bianhao=?"
+            DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and bianhao=?"
             Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
             r5.Read()
-            Dim chuzhi As Decimal = CDec(r5.Item(0))
+            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
             Label3.Text = Math.Round(chuzhi, 2)
             CN.Close()
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
 
+        Finally
+            CN.Close()
         End Try
     End Sub
 

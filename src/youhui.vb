@@ -7,11 +7,11 @@ Public Class youhui
     Inherits System.Windows.Forms.Form
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim mydcn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
             Dim mycon As New zhucebiao
             Dim str As String = mycon.str() & "initial catalog = fuzhuang"
 
-            Dim mydcn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             mydcn.Open()
             Dim myda As New OleDbDataAdapter()
             myda.SelectCommand = New OleDbCommand()
@@ -21,9 +21,9 @@ Public Class youhui
             Dim myyouhui As Decimal
             Dim day, jd As DateTime
 
-            ' The range runs from 00:00:01 on the first day to 23:59:59 on the last; if the first
+            ' The range runs from 00:00:00 on the first day to 23:59:59 on the last; if the first
             ' date is after the second, nothing matches and the total is 0.
-            day = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            day = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             jd = New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
             myda.SelectCommand.Parameters.Add("@day", SqlDbType.SmallDateTime).Value = day
@@ -34,13 +34,14 @@ Public Class youhui
 
             Dim yh As Integer = 0
             ' Only lines with a discount above zero are listed; the aliases become the grid's
-            ' column headers.
-            myda.SelectCommand.CommandText = "select shijian AS 时间,xiangmu as 名称,danwei as 单位,guige as 规格型号,shuliang as 数量,danjia as 单价,yingshou as 金额,youhui as 优惠 from xiaoshou where shijian>=#" & day & "# and shijian<=#" & jd & "# and youhui>" & yh
+            ' column headers. OleDb binds by position, so the two ? take @day and @jd, whatever the
+            ' machine's regional settings.
+            myda.SelectCommand.CommandText = "select shijian AS 时间,xiangmu as 名称,danwei as 单位,guige as 规格型号,shuliang as 数量,danjia as 单价,yingshou as 金额,youhui as 优惠 from xiaoshou where shijian>=? and shijian<=? and youhui>" & yh
             myda.Fill(myds, "xiaoshou")
 
             Me.DataGrid1.DataSource = myds.Tables("xiaoshou")
             ' Uses the same filter as the grid query, so the total covers exactly the listed rows.
-            myda.SelectCommand.CommandText = "select sum(youhui) from xiaoshou where shijian>=#" & day & "# and shijian<=#" & jd & "# and youhui>" & yh
+            myda.SelectCommand.CommandText = "select sum(youhui) from xiaoshou where shijian>=? and shijian<=? and youhui>" & yh
             ' Fill leaves an already-open connection open, so the reader can run on it here.
             dr = myda.SelectCommand.ExecuteReader
             dr.Read()
@@ -59,6 +60,8 @@ Public Class youhui
             mydcn.Close()
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+        Finally
+            mydcn.Close()
         End Try
     End Sub
 

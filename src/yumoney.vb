@@ -12,15 +12,15 @@ Partial Public Class yumoney
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim Connection6 As OleDbConnection
+        Connection6 = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\zhyocar.mdb")
         Try
             Dim DataAdapter6 As OleDbDataAdapter
-            Dim Connection6 As OleDbConnection
             Dim dr119 As OleDbDataReader
             Dim ds6 As DataSet
             Dim dt As Date
             Dim yue As Decimal
             Dim dt2 As Date
-            Connection6 = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\zhyocar.mdb")
             ' Open connection.
             Connection6.Open()
             ' Create DataAdapter.
@@ -29,9 +29,9 @@ Partial Public Class yumoney
             DataAdapter6.SelectCommand.Connection = Connection6
             ' Create DataSet.
             ds6 = New DataSet
-            ' The range starts at 00:00:01 on the first day and ends at 23:59:59 on the last; both
+            ' The range starts at 00:00:00 on the first day and ends at 23:59:59 on the last; both
             ' bounds are inclusive.
-            dt = (New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1))
+            dt = (New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0))
             dt2 = (New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59))
             DataAdapter6.SelectCommand.CommandText = "select shijian as 时间,kahao as 卡号,xiangmu as 充值项目,[money] as 金额或次数,yu as 上次剩余 from chongzhijilu where shijian>=? and shijian<=?"
             ' OleDb binds ? by position, not by name, so dt must be added before dt2.
@@ -42,12 +42,11 @@ Partial Public Class yumoney
             DataGrid1.DataSource = ds6
             DataGrid1.SetDataBinding(ds6, "chongzhijilu")
             ' The same command is reused so that both date parameters still apply to the total.
-            DataAdapter6.SelectCommand.CommandText = "select sum(money) from chongzhijilu where shijian>=? and shijian<=?"
+            DataAdapter6.SelectCommand.CommandText = "select sum([money]) from chongzhijilu where shijian>=? and shijian<=?"
             dr119 = DataAdapter6.SelectCommand.ExecuteReader()
             dr119.Read()
-            ' With no rows in range, SUM returns DBNull; the conversion to Decimal then throws,
-            ' and the handler below shows it.
-            yue = dr119(0)
+            ' With no rows in range, SUM returns DBNull, shown as a total of 0.
+            yue = If(IsDBNull(dr119(0)), 0D, dr119(0))
             dr119.Close()
             ' Decimal rounding defaults to round-half-even: 2.345 becomes 2.34, and 2.355 becomes
             ' 2.36.
@@ -57,15 +56,17 @@ Partial Public Class yumoney
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
 
+        Finally
+            Connection6.Close()
         End Try
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim Connection3 As OleDbConnection
+        Connection3 = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\zhyocar.mdb")
         Try
             Dim DataAdapter3 As OleDbDataAdapter
-            Dim Connection3 As OleDbConnection
             Dim ds3 As DataSet
-            Connection3 = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\zhyocar.mdb")
             ' Open connection.
             Connection3.Open()
             ' Create DataAdapter.
@@ -86,6 +87,8 @@ Partial Public Class yumoney
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+        Finally
+            Connection3.Close()
         End Try
     End Sub
 End Class

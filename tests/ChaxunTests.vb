@@ -34,9 +34,12 @@ Public Class ChaxunTests
         Huizong(#4/1/2011#, "洗车", 1000, "现金", "浙A1", "1", "B1")
         Huizong(#2/28/2011 11:00:00 PM#, "洗车", 1000, "现金", "浙A1", "1", "B1")
         Dim f As xiaoshoujilu = Range(Shown(New xiaoshoujilu), #3/1/2011#, #3/31/2011#)
-        Assert.Empty(Messages(Sub() f.Button1.PerformClick()))
+        DayFirst(Sub() Assert.Empty(Messages(Sub() f.Button1.PerformClick())))
         Assert.Equal({"洗车", "打蜡"}, Column(f.DataGrid1, "项目"))
         Assert.Equal("110.5", f.Label3.Text)
+        Range(f, #3/1/2010#, #3/31/2010#)
+        Assert.Empty(Messages(Sub() f.Button1.PerformClick()))
+        Assert.Equal("0", f.Label3.Text)
         f.Close()
     End Sub
 
@@ -84,6 +87,9 @@ Public Class ChaxunTests
         f.TextBox1.Text = "C1"
         Assert.Empty(Messages(Sub() f.Button2.PerformClick()))
         Assert.Equal({500D, 300D}, Column(f.DataGrid1, "金额或次数"))
+        Range(f, #8/1/2013#, #8/31/2013#)
+        Assert.Empty(Messages(Sub() f.Button1.PerformClick()))
+        Assert.Equal("0", f.Label3.Text)
         f.Close()
     End Sub
 
@@ -105,7 +111,7 @@ Public Class ChaxunTests
         Sql("taltavia", "insert into xiaoshou(shijian,xiangmu,danwei,guige,shuliang,danjia,yingshou,youhui) values(?,'精洗','次','',1,100,90,10),(?,'镀膜','次','',1,500,500,0),(?,'打蜡','次','',1,1300,1275.5,24.5)",
             #12/1/2016 8:00:00 AM#, #12/2/2016#, #12/31/2016 11:00:00 PM#)
         Dim f As youhui = Range(Shown(New youhui), #12/1/2016#, #12/31/2016#)
-        Assert.Empty(Messages(Sub() f.Button1.PerformClick()))
+        DayFirst(Sub() Assert.Empty(Messages(Sub() f.Button1.PerformClick())))
         Assert.Equal({"精洗", "打蜡"}, Column(f.DataGrid1, "名称"))
         Assert.Equal("34.50 元", f.Label2.Text)
         f.Close()
