@@ -11,8 +11,9 @@ Public Class xianjinshouzhi
         Dim cn As String
         Dim codestr As New zhucebiao
         cn = codestr.str & "initial catalog = jiuyou"
+        Dim myconnection As New System.Data.SqlClient.SqlConnection
         Try
-            Dim myconnection As New System.Data.SqlClient.SqlConnection(cn)
+            myconnection.ConnectionString = cn
             myconnection.Open()
             Dim mycmd As New System.Data.SqlClient.SqlCommand
             mycmd.Connection = myconnection
@@ -52,6 +53,8 @@ Public Class xianjinshouzhi
 
         Catch exp As Exception
             MessageBox.Show(exp.ToString)
+        Finally
+            myconnection.Close()
         End Try
    
     End Sub
@@ -65,18 +68,19 @@ Public Class xianjinshouzhi
         Dim maxid As Decimal
         Dim codestr As New zhucebiao
         cn = codestr.str & "initial catalog = jiuyou"
+        Dim myconnection As New System.Data.SqlClient.SqlConnection
         Try
-            ' The starting number comes from this Access file, while saving and deleting use the
-            ' SQL Server catalog jiuyou.
-            Dim myconnection As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\zhyocar.mdb")
+            ' The starting number follows the entries already saved in the SQL Server catalog
+            ' jiuyou, where saving and deleting go too.
+            myconnection.ConnectionString = cn
             myconnection.Open()
-            Dim mycmd As New System.Data.OleDb.OleDbCommand
+            Dim mycmd As New System.Data.SqlClient.SqlCommand
             mycmd.Connection = myconnection
             mycmd.CommandText = "select MAX(id) from xianjinshouzhi"
-            Dim dr As OleDb.OleDbDataReader = mycmd.ExecuteReader
+            Dim dr As System.Data.SqlClient.SqlDataReader = mycmd.ExecuteReader
             dr.Read()
             ' On an empty table MAX returns DBNull, and assigning it to a Decimal throws, so the
-            ' Catch below starts numbering at 1. A missing or unreadable file also ends there.
+            ' Catch below starts numbering at 1. A server that cannot be reached also ends there.
             maxid = dr(0)
             dr.Close()
             myconnection.Close()
@@ -84,6 +88,8 @@ Public Class xianjinshouzhi
         Catch
             maxid = 1
             xuhao.Text = maxid
+        Finally
+            myconnection.Close()
         End Try
         xuhao.Focus()
     End Sub
@@ -92,8 +98,9 @@ Public Class xianjinshouzhi
         Dim cn As String
         Dim codestr As New zhucebiao
         cn = codestr.str & "initial catalog = jiuyou"
+        Dim myconnection As New System.Data.SqlClient.SqlConnection
         Try
-            Dim myconnection As New System.Data.SqlClient.SqlConnection(cn)
+            myconnection.ConnectionString = cn
             myconnection.Open()
             Dim mycmd As New System.Data.SqlClient.SqlCommand
             mycmd.Connection = myconnection
@@ -106,6 +113,8 @@ Public Class xianjinshouzhi
             myconnection.Close()
         Catch exp As Exception
             MessageBox.Show(exp.ToString)
+        Finally
+            myconnection.Close()
         End Try
     End Sub
 

@@ -5,6 +5,7 @@ Public Class ChuangtiTests
 
     <Fact>
     Public Sub MainMenuOpensEachWindowAndExitCloses()
+        SqlServer()
         Dim main As zhuchuangti = Shown(New zhuchuangti)
         Dim items() As MenuItem = {main.MenuItem1, main.MenuItem2, main.MenuItem3, main.MenuItem4, main.MenuItem5, main.MenuItem6, main.MenuItem7}
         Dim types() As Type = {GetType(huiyuankajz), GetType(xiaoshoujilu), GetType(xianjinshouzhi), GetType(yumoney), GetType(caigoutuihuo), GetType(youhui), GetType(yuebao)}

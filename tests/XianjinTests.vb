@@ -6,11 +6,13 @@ Public Class XianjinTests
 
     <Fact>
     Public Sub OpeningProposesTheNextNumber()
-        Sql("zhyocar", "delete from xianjinshouzhi")
+        SqlServer()
+        Shown(New xianjinshouzhi).Close()
+        Scalar(jiuyou, "delete from xianjinshouzhi")
         Dim f As xianjinshouzhi = Shown(New xianjinshouzhi)
         Assert.Equal("1", f.xuhao.Text)
         f.Close()
-        Sql("zhyocar", "insert into xianjinshouzhi(id,shijian,money,shixiang,fangxiang,jingban) values(41,?,10,'','借','')", Now)
+        Scalar(jiuyou, "insert into xianjinshouzhi(id,money,shixiang,fangxiang,jingban) values(41,10,'','借','')")
         f = Shown(New xianjinshouzhi)
         Assert.Equal("42", f.xuhao.Text)
         f.Close()
@@ -45,6 +47,7 @@ Public Class XianjinTests
 
     <Fact>
     Public Sub EnterWalksTheFieldsAndNamesTheDirection()
+        SqlServer()
         Dim f As xianjinshouzhi = Shown(New xianjinshouzhi)
         Dim boxes() As Control = {f.xuhao, f.money, f.shixiang, f.fangxiang, f.jingban, f.Button1}
         For i As Integer = 0 To boxes.Length - 2
