@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-Imports Microsoft.Win32
 Partial Public Class yuebao
 
     Public Sub New()

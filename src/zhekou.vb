@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports Microsoft.Win32
 ''' <summary>
 ''' Maps a member's points to a price percentage and a card name, using thresholds stored under
@@ -6,7 +5,7 @@ Imports Microsoft.Win32
 ''' </summary>
 Public Class zhekou
     Function bili(ByVal jifen As Integer) As Decimal  '计算百分之百的用积分
-        Dim jifani, jinka, yinka, tongka As Integer
+        Dim baijinka, jinka, yinka, tongka As Integer
         Dim bilir As Decimal
         Dim reg As RegistryKey
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\jibie", False)
@@ -14,11 +13,11 @@ Public Class zhekou
         tongka = reg.GetValue("tongka", 0)  '铜卡积分标准   0-'1000
         yinka = reg.GetValue("yinka", 0) '1000-5000
         jinka = reg.GetValue("jinka", 0)  '5000-10000
-        jifani = reg.GetValue("baijinka", 0) '10000以上
+        baijinka = reg.GetValue("baijinka", 0) '10000以上
         reg.Close()
         ' Checks run from the highest threshold down, so thresholds must rise from tongka to
         ' baijinka. With 0/1000/5000/10000, 3000 points gives 90.
-        If jifen >= jifani Then
+        If jifen >= baijinka Then
             bilir = 80
         Else
 
@@ -41,16 +40,16 @@ Public Class zhekou
 
     End Function
     Function leixing(ByVal jifen As Integer) As String '类型
-        Dim jifani, jinka, yinka, tongka As Integer
+        Dim baijinka, jinka, yinka, tongka As Integer
         Dim bilir As String
         Dim reg As RegistryKey
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\jibie", False)
         tongka = reg.GetValue("tongka", 0)  '铜卡积分标准   0-'1000
         yinka = reg.GetValue("yinka", 0) '1000-5000
         jinka = reg.GetValue("jinka", 0)  '5000-10000
-        jifani = reg.GetValue("baijinka", 0) '10000以上
+        baijinka = reg.GetValue("baijinka", 0) '10000以上
         reg.Close()
-        If jifen >= jifani Then
+        If jifen >= baijinka Then
             bilir = "白金卡"
         Else
 

@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On 
-Imports System.Data.OleDb
 Imports Microsoft.Win32
 ''' <summary>
 ''' Each method reads or writes one value under HKEY_CURRENT_USER. The key must already exist,
@@ -53,11 +52,11 @@ Public Class zhucebiao
     End Function
     Public Function tai() As String
         Dim reg As RegistryKey
-        Dim xianqian As String
+        Dim qiantai As String
         reg = Registry.CurrentUser.OpenSubKey("LYDJD\\gwb", False)
-        xianqian = reg.GetValue("qiantai", 0)
+        qiantai = reg.GetValue("qiantai", 0)
         reg.Close()
-        Return xianqian
+        Return qiantai
     End Function
 
     Public Function setdanjia(ByVal danjia As String) As String  '写单价
@@ -92,52 +91,52 @@ Public Class zhucebiao
     ''' LPT and COM are kept under separate keys (qianxiang and guxian); lpt() and com() below must
     ''' read those same paths.
     ''' </summary>
-    Public Function setlpt(ByVal rukua As String) As String  '写LPT
+    Public Function setlpt(ByVal lpt As String) As String  '写LPT
         Dim reg As RegistryKey
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\qianxiang", True)
-        reg.SetValue("lpt", rukua)
+        reg.SetValue("lpt", lpt)
         reg.Close()
     End Function
-    Public Function setcom(ByVal rukuaa As String) As String  '写COM
+    Public Function setcom(ByVal com As String) As String  '写COM
         Dim reg As RegistryKey
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\guxian", True)
-        reg.SetValue("com", rukuaa)
+        reg.SetValue("com", com)
         reg.Close()
     End Function
-    Public Function setshouhuo(ByVal rukuaaa As String) As String  '送货员
+    Public Function setshouhuo(ByVal shouhuo As String) As String  '送货员
         Dim reg As RegistryKey
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\shouhuo", True)
-        reg.SetValue("yuangong", rukuaaa)
+        reg.SetValue("yuangong", shouhuo)
         reg.Close()
     End Function
     Public Function lpt() As String   '读LPT
         Dim reg As RegistryKey
-        Dim rukua As String
+        Dim lptzhi As String
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\qianxiang", False)
-        rukua = reg.GetValue("lpt", 0)
+        lptzhi = reg.GetValue("lpt", 0)
         reg.Close()
-        Return rukua
+        Return lptzhi
     End Function
     Public Function com() As String   '读COM
         Dim reg As RegistryKey
-        Dim rukua As String
+        Dim comzhi As String
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\guxian", False)
-        rukua = reg.GetValue("com", 0)
+        comzhi = reg.GetValue("com", 0)
         reg.Close()
-        Return rukua
+        Return comzhi
     End Function
     Public Function shouhuo() As String   '读取送货员
         Dim reg As RegistryKey
-        Dim rukua As String
+        Dim shouhuozhi As String
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\shouhuo", False)
-        rukua = reg.GetValue("yuangong", 0)
+        shouhuozhi = reg.GetValue("yuangong", 0)
         reg.Close()
-        Return rukua
+        Return shouhuozhi
     End Function
-    Public Function setbaojing(ByVal name As String) As String   '写到期时间
+    Public Function setbaojing(ByVal baojing As String) As String   '写到期时间
         Dim reg As RegistryKey
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\bb", True)
-        reg.SetValue("bj", name)
+        reg.SetValue("bj", baojing)
         reg.Close()
     End Function
     Public Function baojing() As String   '读到期时间
@@ -148,10 +147,10 @@ Public Class zhucebiao
         reg.Close()
         Return baojingzhi
     End Function
-    Public Function setfangshi(ByVal name As String) As String   '设置付款方式
+    Public Function setfangshi(ByVal fangshi As String) As String   '设置付款方式
         Dim reg As RegistryKey
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\fangshi", True)
-        reg.SetValue("fangshi", name)
+        reg.SetValue("fangshi", fangshi)
         reg.Close()
     End Function
     Public Function fangshi() As String   '读取付款方式
@@ -162,38 +161,38 @@ Public Class zhucebiao
         reg.Close()
         Return fangshizhi
     End Function
-    Public Function setshengri(ByVal name As String) As String   '写入生日
+    Public Function setshengri(ByVal shengri As String) As String   '写入生日
         Dim reg As RegistryKey
         ' This stores the value under the name "fangshi" inside the shengri key. shengri() reads
         ' that same name, so rename both together.
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\shengri", True)
-        reg.SetValue("fangshi", name)
+        reg.SetValue("fangshi", shengri)
         reg.Close()
     End Function
     Public Function shengri() As String
         Dim reg As RegistryKey
-        Dim fangshi As String
+        Dim shengrizhi As String
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\shengri", False)
-        fangshi = reg.GetValue("fangshi", 0)
+        shengrizhi = reg.GetValue("fangshi", 0)
         reg.Close()
-        Return fangshi
+        Return shengrizhi
     End Function
     ''' <summary>
     ''' The jibie key also holds the tongka, yinka, jinka and baijinka thresholds read by zhekou;
     ''' this writes only the "jibie" value beside them.
     ''' </summary>
-    Public Function setjibie(ByVal name As String) As String   '写入级别
+    Public Function setjibie(ByVal jibie As String) As String   '写入级别
         Dim reg As RegistryKey
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\jibie", True)
-        reg.SetValue("jibie", name)
+        reg.SetValue("jibie", jibie)
         reg.Close()
     End Function
     Public Function jibie() As String
         Dim reg As RegistryKey
-        Dim fangshi As String
+        Dim jibiezhi As String
         reg = Registry.CurrentUser.OpenSubKey("huiyuan\\jibie", False)
-        fangshi = reg.GetValue("jibie", 0)
+        jibiezhi = reg.GetValue("jibie", 0)
         reg.Close()
-        Return fangshi
+        Return jibiezhi
     End Function
 End Class
