@@ -65,12 +65,11 @@ Partial Public Class huiyuankajz
     Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
         ' The lookup runs only on Enter, as the form's label tells staff to press it after typing
         ' a number by hand.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             Try
                 jifen = 0
                 cishu = 0
-                Dim zhc As New zhucebiao
                 con.Open()
                 Dim ocm As New OleDbCommand
                 ocm.Connection = con
@@ -117,9 +116,6 @@ Partial Public Class huiyuankajz
                 jzriq = jzriqi
                 Label18.Text = zhengjian
                 Dim jzriqian As Date = Now
-                Dim zhongdate As Date = jzriqi
-                Dim aad As Date = Now
-                Dim mm As Long = DateDiff(DateInterval.Day, jzriqi, jzriqian)
                 ' An expired card exits here, before the package grid and the service list are
                 ' refilled.
                 If jzriqian > jzriqi Then MessageBox.Show("此卡已经超过有效期") : Exit Sub
@@ -179,10 +175,9 @@ Partial Public Class huiyuankajz
             oda.SelectCommand.Connection = con
             Dim ds As New DataSet
 
-            Dim zhiban As String = zhc.name
+            zhiban = zhc.name
             prdanwei = ""
-            Me.zhiban = zhiban
-            Dim xxx As String = "0"
+            Dim ling As String = "0"
             Dim leixing As String = "储值卡"
 
             ' The count is read before anything is written, so a card box that is empty, a service
@@ -191,11 +186,11 @@ Partial Public Class huiyuankajz
             ocm.Parameters.Clear()
             ocm.Parameters.AddWithValue("?", TextBox2.Text)
             ocm.Parameters.AddWithValue("?", ComboBox1.Text)
-            Dim odr12 As OleDbDataReader = ocm.ExecuteReader
-            odr12.Read()
-            Dim xx As Integer = odr12.Item(0)
-            odr12.Close()
-            If xx < 1 Then MessageBox.Show("此项目套餐次数已用完！") : Exit Sub
+            Dim odr As OleDbDataReader = ocm.ExecuteReader
+            odr.Read()
+            Dim kexiaofei As Integer = odr.Item(0)
+            odr.Close()
+            If kexiaofei < 1 Then MessageBox.Show("此项目套餐次数已用完！") : Exit Sub
             ' OleDb binds ? placeholders by position, not by name, so the parameters below must
             ' stay in the same order as this column list.
             ocm.CommandText = "insert into xiaofei(shijian,fangshi,cardkey,xiangmu,[money],zhiban,jifen,nam,bumen,dianhua,cv,bey,sy)values(?,?,?,?,?,?,?,?,?,?,?,?,?)"
@@ -204,23 +199,23 @@ Partial Public Class huiyuankajz
             ocm.Parameters.AddWithValue("?", leixing)
             ocm.Parameters.AddWithValue("?", TextBox2.Text)
             ocm.Parameters.AddWithValue("?", Trim(ComboBox1.Text))
-            ocm.Parameters.AddWithValue("?", xxx)
+            ocm.Parameters.AddWithValue("?", ling)
             ' Passing an empty string instead of Nothing means a missing name is stored as "".
             ocm.Parameters.AddWithValue("?", If(zhiban, ""))
-            ocm.Parameters.AddWithValue("?", xxx)
+            ocm.Parameters.AddWithValue("?", ling)
             ocm.Parameters.AddWithValue("?", If(na, ""))
             ocm.Parameters.AddWithValue("?", Label18.Text)
             ocm.Parameters.AddWithValue("?", Label22.Text)
-            ocm.Parameters.AddWithValue("?", xxx)
-            ocm.Parameters.AddWithValue("?", xxx)
-            ocm.Parameters.AddWithValue("?", xxx)
+            ocm.Parameters.AddWithValue("?", ling)
+            ocm.Parameters.AddWithValue("?", ling)
+            ocm.Parameters.AddWithValue("?", ling)
             ocm.ExecuteNonQuery()
             ' The count is lowered by reading it and writing it back, not by an update expression.
             ' For example, 5 is written back as "4".
-            Dim yyy As String = xx - 1
+            Dim shengyu As String = kexiaofei - 1
             ocm.CommandText = "update taocan set cishu=? where kahao=? and xiangmu=?"
             ocm.Parameters.Clear()
-            ocm.Parameters.AddWithValue("?", yyy)
+            ocm.Parameters.AddWithValue("?", shengyu)
             ocm.Parameters.AddWithValue("?", TextBox2.Text)
             ocm.Parameters.AddWithValue("?", ComboBox1.Text)
             ocm.ExecuteNonQuery()
@@ -236,13 +231,13 @@ Partial Public Class huiyuankajz
             ' line.
             ocm.CommandText = "select danwei,dizhi,dianhua from ziliao"
             ocm.Parameters.Clear()
-            Dim odr13 As OleDbDataReader = ocm.ExecuteReader
-            Do While odr13.Read
-                pdanwei = odr13.Item(0)
-                pdizhi = odr13.Item(1)
-                pdianhua = odr13.Item(2)
+            Dim odrZiliao As OleDbDataReader = ocm.ExecuteReader
+            Do While odrZiliao.Read
+                pdanwei = odrZiliao.Item(0)
+                pdizhi = odrZiliao.Item(1)
+                pdianhua = odrZiliao.Item(2)
             Loop
-            odr13.Close()
+            odrZiliao.Close()
             ' The receipt reads these fields rather than the controls, so they are copied before
             ' TextBox2 is cleared.
             pxiangmu = ComboBox1.Text
@@ -251,7 +246,7 @@ Partial Public Class huiyuankajz
             con.Dispose()
             TextBox2.Text = ""
 
-            pshengyu = yyy
+            pshengyu = shengyu
             ' Print raises PrintPage during this call, so every p field must be set before this
             ' line.
             PrintDocument1.Print()
@@ -267,28 +262,28 @@ Partial Public Class huiyuankajz
     End Sub
 
     ''' <summary>
-    ''' Draws a single-page receipt, since HasMorePages is never set. Rows are offset from x = 50:
-    ''' time at 60, service at 80, remaining uses at 110, card number at 140, separator at 160, shop
-    ''' phone at 180, and closing line at 210.
+    ''' Draws a single-page receipt, since HasMorePages is never set. Rows are offset from
+    ''' rowTop = 50: time at 60, service at 80, remaining uses at 110, card number at 140, separator
+    ''' at 160, shop phone at 180, and closing line at 210.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Try
             Dim printFont1 As New Font("arial", 9)
             Dim printFont2 As New Font("arial", 9)
 
-            Dim x As Integer = 50
-            Dim gg As Integer = 20
+            Dim rowTop As Integer = 50
+            Dim leftMargin As Integer = 20
 
-            e.Graphics.DrawString(pdanwei & "结帐单", printFont1, Brushes.Black, 20, 15)
-            e.Graphics.DrawString("=============================================", printFont1, Brushes.Black, 25, 50)
+            e.Graphics.DrawString(pdanwei & "结帐单", printFont1, Brushes.Black, leftMargin, 15)
+            e.Graphics.DrawString("=============================================", printFont1, Brushes.Black, 25, rowTop)
             ' This prints the time of printing, not the time stored in the xiaofei row.
-            e.Graphics.DrawString("时间：" & Now.ToString, printFont2, Brushes.Black, gg, x + 10)
-            e.Graphics.DrawString("消费项目" & Space(9) & pxiangmu, printFont2, Brushes.Black, gg, x + 30)
-            e.Graphics.DrawString("剩余次数" & Space(9) & pshengyu, printFont2, Brushes.Black, gg, x + 60)
-            e.Graphics.DrawString("卡 号 " & Space(9) & pkahao, printFont2, Brushes.Black, gg, x + 90)
-            e.Graphics.DrawString("=============================================", printFont1, Brushes.Black, 25, x + 110)
-            e.Graphics.DrawString(pdianhua, printFont1, Brushes.Black, 20, x + 130)
-            e.Graphics.DrawString("  欢迎下次光临", printFont1, Brushes.Black, 30, x + 160)
+            e.Graphics.DrawString("时间：" & Now.ToString, printFont2, Brushes.Black, leftMargin, rowTop + 10)
+            e.Graphics.DrawString("消费项目" & Space(9) & pxiangmu, printFont2, Brushes.Black, leftMargin, rowTop + 30)
+            e.Graphics.DrawString("剩余次数" & Space(9) & pshengyu, printFont2, Brushes.Black, leftMargin, rowTop + 60)
+            e.Graphics.DrawString("卡 号 " & Space(9) & pkahao, printFont2, Brushes.Black, leftMargin, rowTop + 90)
+            e.Graphics.DrawString("=============================================", printFont1, Brushes.Black, 25, rowTop + 110)
+            e.Graphics.DrawString(pdianhua, printFont1, Brushes.Black, leftMargin, rowTop + 130)
+            e.Graphics.DrawString("  欢迎下次光临", printFont1, Brushes.Black, 30, rowTop + 160)
             printFont1.Dispose()
             printFont2.Dispose()
         Catch ex As Exception
@@ -305,12 +300,11 @@ Partial Public Class huiyuankajz
     ''' lookup.
     ''' </summary>
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
             Try
                 jifen = 0
                 cishu = 0
-                Dim zhc As New zhucebiao
                 con.Open()
                 Dim ocm As New OleDbCommand
                 ocm.Connection = con
@@ -354,9 +348,6 @@ Partial Public Class huiyuankajz
                 ' there before a use can be recorded.
                 TextBox2.Text = cardkey
                 Dim jzriqian As Date = Now
-                Dim zhongdate As Date = jzriqi
-                Dim aad As Date = Now
-                Dim mm As Long = DateDiff(DateInterval.Day, jzriqi, jzriqian)
                 If jzriqian > jzriqi Then MessageBox.Show("此卡已经超过有效期") : Exit Sub
 
                 oda.SelectCommand.CommandText = "select kahao as 卡号,xiangmu as 项目,cishu as 可消费次数 from taocan where kahao=?"
