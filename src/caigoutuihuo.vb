@@ -17,8 +17,7 @@ Partial Public Class caigoutuihuo
         Dim dateBegin As Date
         Dim dateEnd As Date
         Dim Adapter As System.Data.OleDb.OleDbDataAdapter
-        Dim Canshu As String
-        Dim StrDate As System.Data.OleDb.OleDbDataReader
+        Dim reader As System.Data.OleDb.OleDbDataReader
         Dim ds As DataSet
         Dim cUse As Decimal
         Dim sConn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
@@ -35,16 +34,15 @@ Partial Public Class caigoutuihuo
             ' date to 23:59:59 on the end date.
             dateBegin = New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             dateEnd = New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
-            Dim strCount As Integer = 0
+            Dim count As Integer = 0
             '建立参数
-            Canshu = "0"
 
             ' OleDb binds ? markers by position, not by name, so the three parameters must
             ' stay in this order.
             Adapter.SelectCommand.CommandText = "select bianhao as 商品编号,shijian AS 时间,xiangmu as 品名,danwei as 单位,shuliang as 数量,jinjia as 单价,[money] as 金额 from caigou where shijian>=? and shijian<=? and shuliang <?"
             Adapter.SelectCommand.Parameters.Add("@begin", System.Data.OleDb.OleDbType.Date).Value = dateBegin
             Adapter.SelectCommand.Parameters.Add("@end", System.Data.OleDb.OleDbType.Date).Value = dateEnd
-            Adapter.SelectCommand.Parameters.Add("@count", System.Data.OleDb.OleDbType.Integer).Value = strCount
+            Adapter.SelectCommand.Parameters.Add("@count", System.Data.OleDb.OleDbType.Integer).Value = count
             Adapter.Fill(ds, "caigou")
             DataGrid1.DataSource = ds
             DataGrid1.SetDataBinding(ds, "caigou")
@@ -52,15 +50,15 @@ Partial Public Class caigoutuihuo
             ' in the grid.
             Adapter.SelectCommand.CommandText = "select sum([money]) from caigou where shijian>=? and shijian<=? and shuliang<?"
 
-            StrDate = Adapter.SelectCommand.ExecuteReader
-            StrDate.Read()
+            reader = Adapter.SelectCommand.ExecuteReader
+            reader.Read()
             ' SUM returns NULL when no row matches, and the total then shows 0.
-            If IsDBNull(StrDate(0)) Then
+            If IsDBNull(reader(0)) Then
                 cUse = 0
             Else
-                cUse = StrDate(0)
+                cUse = reader(0)
             End If
-            StrDate.Close()
+            reader.Close()
             Label1.Text = "总金额 ：" & FormatNumber(cUse, 2)
             sConn.Close()
         Catch ex As Exception

@@ -9,8 +9,8 @@ Public Class youhui
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim mydcn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\dradetro\Data\taltavia.mdb")
         Try
-            Dim mycon As New zhucebiao
-            Dim str As String = mycon.str() & "initial catalog = fuzhuang"
+            Dim zhuce As New zhucebiao
+            Dim str As String = zhuce.str() & "initial catalog = fuzhuang"
 
             mydcn.Open()
             Dim myda As New OleDbDataAdapter()
@@ -49,13 +49,12 @@ Public Class youhui
             If IsDBNull(dr(0)) Then
                 myyouhui = 0
             Else
-                myyouhui = CType(dr(0), Decimal)
+                myyouhui = dr(0)
             End If
             ' Rounds to two places, e.g. 12.346 becomes 12.35, shown as "12.35 元".
             myyouhui = FormatNumber(myyouhui, 2)
             dr.Close()
-            Dim mymy As New zhucebiao
-            Dim myfuzhuang As String = mymy.name()
+            Dim zhiban As String = zhuce.name()
             Me.Label2.Text = FormatNumber(myyouhui, 2) & " 元"
             mydcn.Close()
         Catch ex As Exception
