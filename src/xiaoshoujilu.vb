@@ -72,13 +72,13 @@ Public Class xiaoshoujilu
             ' The dates go as the first two parameters, whatever the machine's regional settings,
             ' and the total query reuses them, so the grid and the total cover the same rows.
             DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=?"
-            Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
-            r5.Read()
+            Dim dr As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
+            dr.Read()
             ' SUM over zero rows returns DBNull, shown as a total of 0.
-            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
+            Dim heji As Decimal = If(IsDBNull(dr.Item(0)), 0D, dr.Item(0))
             ' Math.Round on a Decimal rounds half to even. For example, 12.345 becomes 12.34 and
             ' 12.355 becomes 12.36.
-            Label3.Text = Math.Round(chuzhi, 2)
+            Label3.Text = Math.Round(heji, 2)
             CN.Close()
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
@@ -120,10 +120,10 @@ Public Class xiaoshoujilu
             ' Fill leaves the connection open because it was opened before Fill, so ExecuteReader
             ' can run on the same command without reopening it.
             DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and xiangmu=?"
-            Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
-            r5.Read()
-            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
-            Label3.Text = Math.Round(chuzhi, 2)
+            Dim dr As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
+            dr.Read()
+            Dim heji As Decimal = If(IsDBNull(dr.Item(0)), 0D, dr.Item(0))
+            Label3.Text = Math.Round(heji, 2)
             CN.Close()
 
         Catch ex As Exception
@@ -166,10 +166,10 @@ Public Class xiaoshoujilu
             DataGrid1.DataSource = ds.Tables("ticheng")
 
             DA.SelectCommand.CommandText = "select sum([money]) from ticheng where shijian>=? and shijian<=? and yuangong=?"
-            Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
-            r5.Read()
-            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
-            Label3.Text = Math.Round(chuzhi, 2)
+            Dim dr As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
+            dr.Read()
+            Dim heji As Decimal = If(IsDBNull(dr.Item(0)), 0D, dr.Item(0))
+            Label3.Text = Math.Round(heji, 2)
             CN.Close()
 
         Catch ex As Exception
@@ -208,10 +208,10 @@ Public Class xiaoshoujilu
             DataGrid1.DataSource = ds.Tables("huizong")
 
             DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and fangshi=?"
-            Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
-            r5.Read()
-            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
-            Label3.Text = Math.Round(chuzhi, 2)
+            Dim dr As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
+            dr.Read()
+            Dim heji As Decimal = If(IsDBNull(dr.Item(0)), 0D, dr.Item(0))
+            Label3.Text = Math.Round(heji, 2)
             CN.Close()
 
         Catch ex As Exception
@@ -250,10 +250,10 @@ Public Class xiaoshoujilu
             DataGrid1.DataSource = ds.Tables("huizong")
 
             DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and chepai=?"
-            Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
-            r5.Read()
-            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
-            Label3.Text = Math.Round(chuzhi, 2)
+            Dim dr As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
+            dr.Read()
+            Dim heji As Decimal = If(IsDBNull(dr.Item(0)), 0D, dr.Item(0))
+            Label3.Text = Math.Round(heji, 2)
             CN.Close()
 
         Catch ex As Exception
@@ -289,10 +289,10 @@ Public Class xiaoshoujilu
             DataGrid1.DataSource = ds.Tables("huizong")
 
             DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and dianhua=?"
-            Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
-            r5.Read()
-            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
-            Label3.Text = Math.Round(chuzhi, 2)
+            Dim dr As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
+            dr.Read()
+            Dim heji As Decimal = If(IsDBNull(dr.Item(0)), 0D, dr.Item(0))
+            Label3.Text = Math.Round(heji, 2)
             CN.Close()
 
         Catch ex As Exception
@@ -329,10 +329,10 @@ Public Class xiaoshoujilu
             DataGrid1.DataSource = ds.Tables("huizong")
 
             DA.SelectCommand.CommandText = "select sum([money]) from huizong where shijian>=? and shijian<=? and bianhao=?"
-            Dim r5 As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
-            r5.Read()
-            Dim chuzhi As Decimal = If(IsDBNull(r5.Item(0)), 0D, CDec(r5.Item(0)))
-            Label3.Text = Math.Round(chuzhi, 2)
+            Dim dr As OleDb.OleDbDataReader = DA.SelectCommand.ExecuteReader
+            dr.Read()
+            Dim heji As Decimal = If(IsDBNull(dr.Item(0)), 0D, dr.Item(0))
+            Label3.Text = Math.Round(heji, 2)
             CN.Close()
 
         Catch ex As Exception
